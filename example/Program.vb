@@ -42,11 +42,11 @@ Public Module Program
         For Each assign In workflow.Descendants(Activities + "Assign")
             ' The value's expression first, then the target's.
             Dim ids As New List(Of Integer)
-            For Each part In {assign.Element(Activities + "Assign.Value"), assign.Element(Activities + "Assign.To")}
-                Dim argument = part.Elements().Single()
+            For Each part In {"Value", "To"}
+                Dim argument = assign.Element(Activities + ("Assign." & part)).Elements().Single()
                 Dim text = argument.Value.Substring(1, argument.Value.Length - 2)
                 Dim id As Integer
-                If Not expressions.CanExecuteExpression(ClrType(argument.Attribute(Xaml + "TypeArguments").Value), text, part Is assign.Element(Activities + "Assign.To"), references, id) Then
+                If Not expressions.CanExecuteExpression(ClrType(argument.Attribute(Xaml + "TypeArguments").Value), text, part = "To", references, id) Then
                     output.WriteLine($"Expression not compiled: {text}")
                     Return 1
                 End If
