@@ -17,9 +17,9 @@ Public Module Program
         Dim references As New List(Of LocationReference)
         Dim kinds As New List(Of String)
         For Each member In workflow.Root.Element(Xaml + "Members").Elements(Xaml + "Property")
-            Dim type = member.@Type
-            references.Add(New LocationReference(member.@Name, ClrType(type.Substring(type.IndexOf("("c) + 1).TrimEnd(")"c))))
-            kinds.Add(type.Substring(0, type.IndexOf("("c)))
+            Dim type = member.@Type.Split("("c, ")"c)
+            references.Add(New LocationReference(member.@Name, ClrType(type(1))))
+            kinds.Add(type(0))
         Next
         For Each variable In workflow.Descendants(Activities + "Variable")
             references.Add(New LocationReference(variable.@Name, ClrType(variable.Attribute(Xaml + "TypeArguments").Value)))

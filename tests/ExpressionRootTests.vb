@@ -72,9 +72,10 @@ Public Class ExpressionRootTests
         For Each i In {0, 2, 4}
             Dim id = IdOf(i)
             Dim target = CType(root.InvokeExpression(id, locations), Location)
-            Assert.Equal(Of Object)(locations(Array.IndexOf(Names, Texts(i))).Value, target.Value)
+            Dim written = locations(Array.IndexOf(Names, Texts(i)))
+            Assert.Equal(Of Object)(written.Value, target.Value)
             target.Value = "written " & id
-            Assert.Equal(Of Object)("written " & id, locations(Array.IndexOf(Names, Texts(i))).Value)
+            Assert.Equal(Of Object)("written " & id, written.Value)
         Next
         Assert.Null(root.InvokeExpression(6, locations))
         Assert.Null(root.InvokeExpression(6, references, context))
