@@ -1,4 +1,4 @@
-''' <summary>Jobs 3 to 5: MailBodyGenerator_Expressions as the workflow runtime calls it.</summary>
+''' <summary>MailBodyGenerator_Expressions as the workflow runtime calls it.</summary>
 Public Class ExpressionRootTests
     ' The six expression texts as the workflow holds them: each Assign's target, then its value.
     Private Shared ReadOnly Texts As String() = XDocument.Load(Path.Combine(AppContext.BaseDirectory, "MailBodyGenerator.xaml")).Descendants().

@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 and 2: the mail bodies, through the start's run function on the shipped workflow.</summary>
+''' <summary>The mail bodies, through the start's run function on the shipped workflow.</summary>
 Public Class MailBodyTests
     Private Shared ReadOnly WorkflowPath As String = Path.Combine(AppContext.BaseDirectory, "MailBodyGenerator.xaml")
     Private Const Footer As String = "Venlig hilsen<br>TALDAVIO<br><br><font size='2' color='black'><strong>*Denne e-mail er autogenereret og kan ikke besvares. Oplever du fejl, eller har du spørgsmål til produktet, kan TALDAVIO support & DevOps team kontaktes på mail: Support@taldavio.example</strong></font>"
