@@ -261,8 +261,7 @@ Public Class MailBodyGenerator_Expressions
     <EditorBrowsable(EditorBrowsableState.Never)> _
     Public Function GetRequiredLocations(ByVal expressionId As Integer) As IList(Of String) Implements ICompiledExpressionRoot.GetRequiredLocations
         ' No expression asks for extra locations, so this always returns an empty list.
-        Dim requiredLocations As List(Of String) = New List(Of String)()
-        Return requiredLocations
+        Return New List(Of String)()
     End Function
 
     ''' <summary>
